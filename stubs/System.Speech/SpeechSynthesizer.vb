@@ -4,8 +4,6 @@
 Namespace System.Speech.Synthesis
     Public Enum SynthesizerState
         Ready
-        Speaking
-        Paused
     End Enum
 
     Public Class VoiceInfo
