@@ -6,7 +6,7 @@ Module Module_Utils
             ' 1200.
             Dim fact As Double = 10 ^ CInt(nDigits - Int(Math.Log10(Math.Abs(n))) - 1)
             n *= fact
-            n = CInt(n)
+            n = Math.Round(n)
             n /= fact
         Catch
 
