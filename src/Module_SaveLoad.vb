@@ -105,25 +105,25 @@ Module Module_SaveLoad
             sw.WriteLine("===========================================")
 
             Dim r = GetFormRectangle(Form1)
-            sw.WriteLine(TabString("Form1_Top", r.Top, ""))
-            sw.WriteLine(TabString("Form1_Left", r.Left, ""))
-            sw.WriteLine(TabString("Form1_Width", r.Width, ""))
-            sw.WriteLine(TabString("Form1_Height", r.Height, ""))
+            sw.WriteLine(TabString("Form1_Top", r.Top))
+            sw.WriteLine(TabString("Form1_Left", r.Left))
+            sw.WriteLine(TabString("Form1_Width", r.Width))
+            sw.WriteLine(TabString("Form1_Height", r.Height))
             ' Written as the enum's integer; Load_INI reads it back with CInt.
-            sw.WriteLine(TabString("Form1_WindowState", Form1.WindowState, ""))
+            sw.WriteLine(TabString("Form1_WindowState", Form1.WindowState))
 
             '---------------------------------------------------------------------------
 
-            sw.WriteLine(TabString("", Double.NaN, ""))
-            sw.WriteLine(TabString(" TTS Params", Double.NaN, ""))
+            sw.WriteLine(TabString(""))
+            sw.WriteLine(TabString(" TTS Params"))
             sw.WriteLine("===========================================")
-            sw.WriteLine(TabString("TTS_VoiceIndex", Form1.GetVoiceIndex(), ""))
+            sw.WriteLine(TabString("TTS_VoiceIndex", Form1.GetVoiceIndex()))
             sw.WriteLine(TabString("TTS_Slot", Form1.txt_SlotTTS.Text.Trim()))
             sw.WriteLine(TabString("TTS_RoundToDigits", Form1.txt_RoundToDigits.Text.Trim()))
             sw.WriteLine(TabString("TTS_MinChange", Form1.txt_MinChange.Text.Trim()))
             sw.WriteLine(TabString("TTS_MinTime", Form1.txt_MinTime.Text.Trim()))
-            sw.WriteLine(TabString("TTS_Speed", Form1.tbar_Speed.Value, ""))
-            sw.WriteLine(TabString("TTS_Volume", Form1.tbar_Volume.Value, ""))
+            sw.WriteLine(TabString("TTS_Speed", Form1.tbar_Speed.Value))
+            sw.WriteLine(TabString("TTS_Volume", Form1.tbar_Volume.Value))
 
         Catch
             ' Errore apertura file, non fare niente, si continua senza leggere le impostazioni.
